@@ -1,0 +1,25 @@
+' Every test drives forms on one thread and shares PublicFunction's data, so none runs in parallel.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Module TestData
+    ''' <summary>
+    ''' Points PublicFunction at a fresh copy of the shipped data file and returns the copy's path.
+    ''' </summary>
+    Friend Function UseDataCopy() As String
+        Dim sCopy As String = IO.Path.GetTempFileName()
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TeldalorData.xml"), sCopy, True)
+        PublicFunction.sDataFile = sCopy
+        Return sCopy
+    End Function
+
+    ''' <summary>
+    ''' Creates and shows MainForm as the program does, over a fresh copy of the data file.
+    ''' </summary>
+    Friend Function ShowMainForm() As MainForm
+        UseDataCopy()
+        Dim frm As New MainForm()
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+End Module
