@@ -20,20 +20,52 @@ Partial Class MainForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.pnl_Main = New System.Windows.Forms.Panel()
+        Me.btn_Meter = New System.Windows.Forms.Button()
+        Me.btn_Next = New System.Windows.Forms.Button()
+        Me.lb_Status = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
         'pnl_Main
         '
+        Me.pnl_Main.AutoScroll = True
         Me.pnl_Main.Location = New System.Drawing.Point(8, 51)
         Me.pnl_Main.Name = "pnl_Main"
         Me.pnl_Main.Size = New System.Drawing.Size(704, 600)
         Me.pnl_Main.TabIndex = 0
+        '
+        'btn_Meter
+        '
+        Me.btn_Meter.Location = New System.Drawing.Point(8, 12)
+        Me.btn_Meter.Name = "btn_Meter"
+        Me.btn_Meter.Size = New System.Drawing.Size(160, 31)
+        Me.btn_Meter.TabIndex = 1
+        Me.btn_Meter.Text = "Meter"
+        '
+        'btn_Next
+        '
+        Me.btn_Next.Location = New System.Drawing.Point(577, 657)
+        Me.btn_Next.Name = "btn_Next"
+        Me.btn_Next.Size = New System.Drawing.Size(135, 31)
+        Me.btn_Next.TabIndex = 4
+        Me.btn_Next.Text = "Next"
+        Me.btn_Next.Visible = False
+        '
+        'lb_Status
+        '
+        Me.lb_Status.AutoSize = True
+        Me.lb_Status.Location = New System.Drawing.Point(8, 694)
+        Me.lb_Status.Name = "lb_Status"
+        Me.lb_Status.Size = New System.Drawing.Size(0, 16)
+        Me.lb_Status.TabIndex = 5
         '
         'MainForm
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(720, 720)
+        Me.Controls.Add(Me.lb_Status)
+        Me.Controls.Add(Me.btn_Next)
+        Me.Controls.Add(Me.btn_Meter)
         Me.Controls.Add(Me.pnl_Main)
         Me.Font = New System.Drawing.Font("Arial", 9.75!)
         Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
@@ -41,7 +73,11 @@ Partial Class MainForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Teldalor"
         Me.ResumeLayout(False)
+        Me.PerformLayout()
 
     End Sub
     Friend WithEvents pnl_Main As System.Windows.Forms.Panel
+    Friend WithEvents btn_Meter As System.Windows.Forms.Button
+    Friend WithEvents btn_Next As System.Windows.Forms.Button
+    Friend WithEvents lb_Status As System.Windows.Forms.Label
 End Class

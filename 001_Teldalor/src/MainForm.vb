@@ -9,6 +9,12 @@ Public Class MainForm
     Friend Shared APPLang As String = System.Globalization.CultureInfo.CurrentUICulture.Name
     Friend Shared APP_Title As String = "Teldalor"
 
+    ' Step 1 of the Meter action. WithEvents handles its events from the moment it is created,
+    ' since its Load already raises them.
+    Friend WithEvents ucMeter As UC_Meter
+    Private sMeterID As String
+    Private sConnect As String
+
     Sub New()
 
         ' 此為設計工具所需的呼叫。
@@ -20,6 +26,69 @@ Public Class MainForm
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         PublicFunction.loadData()
+        btn_Meter.Text = rm.GetString("Menu_Meter")
+        btn_Next.Text = rm.GetString("Button_Next")
     End Sub
+
+    Private Sub btn_Meter_Click(sender As Object, e As EventArgs) Handles btn_Meter.Click
+        ucMeter = New UC_Meter(True, Color.FromArgb(66, 66, 66), UC_Step12.setMode.download)
+        ' Its picture is as tall as it is wide (UI_setup), and its rows lie below the picture. Where
+        ' the font scales it more in width than in height (Mono), its height follows the width so
+        ' that those rows stay in view; the panel scrolls.
+        ucMeter.Height = ucMeter.Width + 172
+        showStep(ucMeter)
+        btn_Next.Visible = True
+    End Sub
+
+    Private Sub showStep(ByVal uc As Control)
+        pnl_Main.Controls.Clear()
+        pnl_Main.Controls.Add(uc)
+    End Sub
+
+    Private Sub ucMeter_rtEvent_MeterID(ByVal tmp As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String) Handles ucMeter.rtEvent_MeterID
+        sMeterID = tmp
+        showStatus()
+    End Sub
+
+    Private Sub ucMeter_rtEvent_CONNECT(ByVal bIsCable As Boolean, ByVal iCOM As Integer) Handles ucMeter.rtEvent_CONNECT
+        If bIsCable Then
+            sConnect = rm.GetString("Conway_Wired")
+        Else
+            sConnect = "COM" & iCOM
+        End If
+        showStatus()
+    End Sub
+
+    Private Sub showStatus()
+        lb_Status.Text = String.Format(rm.GetString("Status_Line"), sMeterID, sConnect)
+    End Sub
+
+    Private Sub btn_Next_Click(sender As Object, e As EventArgs) Handles btn_Next.Click
+        If saveMeter() Then
+            MessageBox.Show(rm.GetString("Msg_Saved"), APP_Title)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves the meter and link chosen in ucMeter into the user profile. False when the choice is
+    ''' not complete; the user has been told why.
+    ''' </summary>
+    Friend Function saveMeter() As Boolean
+        Select Case ucMeter.checkUIbySave()
+            Case 1
+                MessageBox.Show(rm.GetString("Msg_ConwayError"), APP_Title)
+                Return False
+            Case 2
+                MessageBox.Show(rm.GetString("Msg_ComError"), APP_Title)
+                Return False
+        End Select
+        ' Nothing when there is no port; getParameter has already shown Msg_ComError.
+        Dim DT_Meter As DataTable = ucMeter.getParameter()
+        If DT_Meter Is Nothing Then
+            Return False
+        End If
+        PublicFunction.saveUserProfile(DT_Meter)
+        Return True
+    End Function
 
 End Class

@@ -15,7 +15,23 @@ Public Class PublicFunction
         dr_Now_UserProfile = ds.Tables("UserProfile").Rows(0)
     End Sub
 
+    ' With its schema, so that a table left with no rows is still there at the next start.
+    Friend Shared Sub saveData()
+        ds.WriteXml(sDataFile, XmlWriteMode.WriteSchema)
+    End Sub
+
     Friend Shared Function getMeterInfo_ALL() As DataTable
         Return ds.Tables("MeterInfo")
     End Function
+
+    ''' <summary>
+    ''' Writes each Name/Value row of UC_Meter.getParameter into the user profile and saves. The
+    ''' quotes that getParameter puts around MeterUserNo and ConWay are not stored.
+    ''' </summary>
+    Friend Shared Sub saveUserProfile(ByVal DT_Meter As DataTable)
+        For Each dr As DataRow In DT_Meter.Rows
+            dr_Now_UserProfile(dr("Name").ToString) = dr("Value").ToString.Trim("'"c)
+        Next
+        saveData()
+    End Sub
 End Class
