@@ -21,6 +21,7 @@ Partial Class MainForm
     Private Sub InitializeComponent()
         Me.pnl_Main = New System.Windows.Forms.Panel()
         Me.btn_Meter = New System.Windows.Forms.Button()
+        Me.btn_Clear = New System.Windows.Forms.Button()
         Me.btn_Next = New System.Windows.Forms.Button()
         Me.lb_Status = New System.Windows.Forms.Label()
         Me.SuspendLayout()
@@ -40,6 +41,14 @@ Partial Class MainForm
         Me.btn_Meter.Size = New System.Drawing.Size(160, 31)
         Me.btn_Meter.TabIndex = 1
         Me.btn_Meter.Text = "Meter"
+        '
+        'btn_Clear
+        '
+        Me.btn_Clear.Location = New System.Drawing.Point(176, 12)
+        Me.btn_Clear.Name = "btn_Clear"
+        Me.btn_Clear.Size = New System.Drawing.Size(160, 31)
+        Me.btn_Clear.TabIndex = 2
+        Me.btn_Clear.Text = "Clear meter records"
         '
         'btn_Next
         '
@@ -65,6 +74,7 @@ Partial Class MainForm
         Me.ClientSize = New System.Drawing.Size(720, 720)
         Me.Controls.Add(Me.lb_Status)
         Me.Controls.Add(Me.btn_Next)
+        Me.Controls.Add(Me.btn_Clear)
         Me.Controls.Add(Me.btn_Meter)
         Me.Controls.Add(Me.pnl_Main)
         Me.Font = New System.Drawing.Font("Arial", 9.75!)
@@ -78,6 +88,7 @@ Partial Class MainForm
     End Sub
     Friend WithEvents pnl_Main As System.Windows.Forms.Panel
     Friend WithEvents btn_Meter As System.Windows.Forms.Button
+    Friend WithEvents btn_Clear As System.Windows.Forms.Button
     Friend WithEvents btn_Next As System.Windows.Forms.Button
     Friend WithEvents lb_Status As System.Windows.Forms.Label
 End Class

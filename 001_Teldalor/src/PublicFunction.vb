@@ -34,4 +34,21 @@ Public Class PublicFunction
         Next
         saveData()
     End Sub
+
+    ''' <summary>
+    ''' Deletes the stored records of one meter (its MeterInfo AutoNo), saves, and gives how many
+    ''' there were.
+    ''' </summary>
+    Friend Shared Function deleteMeterRecord(ByVal sMeterNo As String) As Integer
+        Dim dt As DataTable = ds.Tables("MeterRecord")
+        Dim iCount As Integer = 0
+        For i As Integer = dt.Rows.Count - 1 To 0 Step -1
+            If dt.Rows(i)("MeterNo").ToString = sMeterNo Then
+                dt.Rows.RemoveAt(i)
+                iCount += 1
+            End If
+        Next
+        saveData()
+        Return iCount
+    End Function
 End Class
