@@ -22,6 +22,7 @@ Partial Class MainForm
         Me.pnl_Main = New System.Windows.Forms.Panel()
         Me.btn_Meter = New System.Windows.Forms.Button()
         Me.btn_Clear = New System.Windows.Forms.Button()
+        Me.btn_Export = New System.Windows.Forms.Button()
         Me.btn_Next = New System.Windows.Forms.Button()
         Me.lb_Status = New System.Windows.Forms.Label()
         Me.SuspendLayout()
@@ -50,6 +51,14 @@ Partial Class MainForm
         Me.btn_Clear.TabIndex = 2
         Me.btn_Clear.Text = "Clear meter records"
         '
+        'btn_Export
+        '
+        Me.btn_Export.Location = New System.Drawing.Point(344, 12)
+        Me.btn_Export.Name = "btn_Export"
+        Me.btn_Export.Size = New System.Drawing.Size(160, 31)
+        Me.btn_Export.TabIndex = 3
+        Me.btn_Export.Text = "Export"
+        '
         'btn_Next
         '
         Me.btn_Next.Location = New System.Drawing.Point(577, 657)
@@ -74,6 +83,7 @@ Partial Class MainForm
         Me.ClientSize = New System.Drawing.Size(720, 720)
         Me.Controls.Add(Me.lb_Status)
         Me.Controls.Add(Me.btn_Next)
+        Me.Controls.Add(Me.btn_Export)
         Me.Controls.Add(Me.btn_Clear)
         Me.Controls.Add(Me.btn_Meter)
         Me.Controls.Add(Me.pnl_Main)
@@ -89,6 +99,7 @@ Partial Class MainForm
     Friend WithEvents pnl_Main As System.Windows.Forms.Panel
     Friend WithEvents btn_Meter As System.Windows.Forms.Button
     Friend WithEvents btn_Clear As System.Windows.Forms.Button
+    Friend WithEvents btn_Export As System.Windows.Forms.Button
     Friend WithEvents btn_Next As System.Windows.Forms.Button
     Friend WithEvents lb_Status As System.Windows.Forms.Label
 End Class

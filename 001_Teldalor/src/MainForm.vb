@@ -32,6 +32,7 @@ Public Class MainForm
         PublicFunction.loadData()
         btn_Meter.Text = rm.GetString("Menu_Meter")
         btn_Clear.Text = rm.GetString("Menu_ClearMeterRecord")
+        btn_Export.Text = rm.GetString("Menu_Export")
         btn_Next.Text = rm.GetString("Button_Next")
     End Sub
 
@@ -41,6 +42,16 @@ Public Class MainForm
 
     Private Sub btn_Clear_Click(sender As Object, e As EventArgs) Handles btn_Clear.Click
         showMeter(False, UC_Step12.setMode.clear)
+    End Sub
+
+    ' OK writes the records as CSV to the path that the dialog gives; Cancel writes nothing.
+    Private Sub btn_Export_Click(sender As Object, e As EventArgs) Handles btn_Export.Click
+        Using frm As New Export()
+            If frm.ShowDialog(Me) = DialogResult.OK Then
+                PublicFunction.exportMeterRecord(frm.tb_Path.Text)
+                MessageBox.Show(String.Format(rm.GetString("Msg_ExportDone"), frm.tb_Path.Text), APP_Title)
+            End If
+        End Using
     End Sub
 
     Private Sub showMeter(ByVal bShowPicture As Boolean, ByVal MODE As UC_Step12.setMode)

@@ -51,4 +51,17 @@ Public Class PublicFunction
         saveData()
         Return iCount
     End Function
+
+    ''' <summary>
+    ''' Writes the stored records as CSV: a header line of the column names, then one line a record.
+    ''' </summary>
+    Friend Shared Sub exportMeterRecord(ByVal sPath As String)
+        Dim dt As DataTable = ds.Tables("MeterRecord")
+        Using sw As New IO.StreamWriter(sPath)
+            sw.WriteLine(String.Join(",", dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName)))
+            For Each dr As DataRow In dt.Rows
+                sw.WriteLine(String.Join(",", dr.ItemArray))
+            Next
+        End Using
+    End Sub
 End Class
