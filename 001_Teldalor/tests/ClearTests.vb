@@ -10,11 +10,6 @@ Public Class ClearTests
         Return frm
     End Function
 
-    Private Shared Sub Click(ByVal uc As Control, ByVal sButton As String)
-        CType(uc.Controls.Find(sButton, True)(0), Button).PerformClick()
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub Next_DeletesTheChosenMetersRecords()
         Using frm As MainForm = ShowClearStep2()

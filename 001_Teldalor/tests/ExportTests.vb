@@ -1,8 +1,4 @@
 Public Class ExportTests
-    Private Shared Sub Click(ByVal frm As Form, ByVal sButton As String)
-        CType(frm.Controls.Find(sButton, True)(0), Button).PerformClick()
-    End Sub
-
     <Fact>
     Public Sub Export_ProposesAFileAndAnswersNextAndCancel()
         Using frm As New Export()

@@ -22,4 +22,10 @@ Friend Module TestData
         Application.DoEvents()
         Return frm
     End Function
+
+    ' Clicks a button that its form or control keeps private.
+    Friend Sub Click(ByVal parent As Control, ByVal sButton As String)
+        CType(parent.Controls.Find(sButton, True)(0), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
 End Module
