@@ -3,14 +3,13 @@
 
 Friend Module TestData
     ''' <summary>
-    ''' Points PublicFunction at a fresh copy of the shipped data file and returns the copy's path.
+    ''' Points PublicFunction at a fresh copy of the shipped data file.
     ''' </summary>
-    Friend Function UseDataCopy() As String
+    Friend Sub UseDataCopy()
         Dim sCopy As String = IO.Path.GetTempFileName()
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TeldalorData.xml"), sCopy, True)
         PublicFunction.sDataFile = sCopy
-        Return sCopy
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Creates and shows MainForm as the program does, over a fresh copy of the data file.
