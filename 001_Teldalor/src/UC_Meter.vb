@@ -132,14 +132,20 @@ Public Class UC_Meter
             DT_Conway.Rows.Add(DrOne2)
         End If
 
-        cb_Conway.DataSource = DT_Conway
+        ' The members are set before the source, so that the first selection already has its Value.
         cb_Conway.DisplayMember = "Display"
         cb_Conway.ValueMember = "Value"
-        ' The saved ConWay is a list position, not a Value (see getParameter), so "1" is the
-        ' second entry, whose Value is 2. Only that case restores the saved port.
+        cb_Conway.DataSource = DT_Conway
+        ' The saved ConWay is the Value less one (see getParameter), so "1" is wireless, whose
+        ' Value is 2. Only that case restores the saved port; where wireless is no longer offered,
+        ' wired is chosen instead.
         If PublicFunction.dr_Now_UserProfile("ConWay").ToString = "1" Then
             cb_Conway.SelectedValue = 2
-            LoadLocalComPoer(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
+            If Not cb_Conway.SelectedValue Is Nothing Then
+                LoadLocalComPoer(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
+            Else
+                cb_Conway.SelectedValue = 1
+            End If
         Else
             cb_Conway.SelectedValue = 1
         End If
@@ -210,9 +216,9 @@ Public Class UC_Meter
 
     Private Sub cb_Conway_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_Conway.SelectedIndexChanged
 
-        ' Branches on list position, not Value. Position 1 loads ports and reports a serial link
-        ' (bIsCable False). Any other position reports a cable link with no port.
-        If cb_Conway.SelectedIndex = 1 Then
+        ' Wireless (Value 2) loads ports and reports a serial link (bIsCable False). Wired, or no
+        ' selection, reports a cable link with no port.
+        If Convert.ToInt32(cb_Conway.SelectedValue) = 2 Then
             LoadLocalComPoer(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
             If Not cb_comport.SelectedValue Is Nothing Then
                 RaiseEvent rtEvent_CONNECT(False, Integer.Parse(cb_comport.SelectedValue.ToString))
@@ -286,6 +292,10 @@ Public Class UC_Meter
             showUserNo(False)
         End If
         Try
+            ' The previous picture is released first, so that its file is no longer locked.
+            If Not PB_MeterPicture.Image Is Nothing Then
+                PB_MeterPicture.Image.Dispose()
+            End If
             ' en-US loads the "_mmol" picture variant. The path is relative to the current
             ' directory, and a missing file leaves a blank, tinted box.
             If MainForm.APPLang = "en-US" Then
@@ -329,8 +339,8 @@ Public Class UC_Meter
             DT_Meter.Rows.Add("MeterUserNo", "'0'")
         End If
 
-        DT_Meter.Rows.Add("ConWay", "'" & cb_Conway.SelectedIndex.ToString & "'")
-        If cb_Conway.SelectedIndex = 0 Then
+        DT_Meter.Rows.Add("ConWay", "'" & (Convert.ToInt32(cb_Conway.SelectedValue) - 1).ToString & "'")
+        If Convert.ToInt32(cb_Conway.SelectedValue) = 1 Then
             DT_Meter.Rows.Add("MeterComPort", "0")
         Else
             ' Returns Nothing when no port exists, so callers must check for it.

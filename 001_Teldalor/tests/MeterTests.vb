@@ -41,6 +41,20 @@ Public Class MeterTests
     End Sub
 
     <Fact>
+    Public Sub WirelessOnly_IsASerialLinkAndSavedAsWireless()
+        Using frm As MainForm = ShowMeterStep("2")
+            Dim uc As UC_Meter = frm.ucMeter
+            ' The profile's wired link is not offered, so the user picks the one entry.
+            uc.cb_Conway.SelectedIndex = 0
+            Assert.True(uc.cb_comport.Visible)
+            Assert.DoesNotContain("Cable", frm.lb_Status.Text)
+            If IO.Ports.SerialPort.GetPortNames().Length > 0 Then
+                Assert.Contains("ConWay='1'", Rows(uc.getParameter()))
+            End If
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MultiUserMeter_OffersItsSlots()
         Using frm As MainForm = ShowMeterStep()
             Dim uc As UC_Meter = frm.ucMeter
