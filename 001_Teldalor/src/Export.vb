@@ -13,7 +13,7 @@ Public Class Export
         InitializeComponent()
 
         ' 在 InitializeComponent() 呼叫之後加入任何初始設定。
-        l_Path.Text = MainForm.Default.rm.GetString("Export_FileName")
+        l_Path.Text = MainForm.rm.GetString("Export_FileName")
     End Sub
 
 
@@ -53,8 +53,8 @@ Public Class Export
     End Sub
 
     Private Sub setToolTip()
-        btnNext.Text = Teldalor.MainForm.Default.rm.GetString("Button_OK")
-        btnCancel.Text = Teldalor.MainForm.Default.rm.GetString("Button_Cancel")
+        btnNext.Text = MainForm.rm.GetString("Button_OK")
+        btnCancel.Text = MainForm.rm.GetString("Button_Cancel")
 
     End Sub
 

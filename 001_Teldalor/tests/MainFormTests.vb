@@ -2,7 +2,6 @@ Public Class MainFormTests
     <Fact>
     Public Sub Start_ReadsTheDataFile()
         Using frm As MainForm = ShowMainForm()
-            Assert.Same(frm, MainForm.Default)
             Dim dt As DataTable = PublicFunction.getMeterInfo_ALL()
             Assert.Equal(3, dt.Rows.Count)
             Assert.Equal("GM-300 Duo", dt.Rows(2)("MeterName").ToString)
