@@ -26,7 +26,7 @@ Partial Class UC_Meter
         Me.l_UserNo = New System.Windows.Forms.Label
         Me.PB_MeterPicture = New System.Windows.Forms.PictureBox
         Me.CB_Meter = New System.Windows.Forms.ComboBox
-        Me.Label3 = New System.Windows.Forms.Label
+        Me.lb_Meter = New System.Windows.Forms.Label
         CType(Me.PB_MeterPicture, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -114,16 +114,16 @@ Partial Class UC_Meter
         Me.CB_Meter.Size = New System.Drawing.Size(172, 24)
         Me.CB_Meter.TabIndex = 4
         '
-        'Label3
+        'lb_Meter
         '
-        Me.Label3.AutoSize = True
-        Me.Label3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label3.ForeColor = System.Drawing.Color.White
-        Me.Label3.Location = New System.Drawing.Point(16, 394)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(46, 16)
-        Me.Label3.TabIndex = 11
-        Me.Label3.Text = "Label3"
+        Me.lb_Meter.AutoSize = True
+        Me.lb_Meter.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lb_Meter.ForeColor = System.Drawing.Color.White
+        Me.lb_Meter.Location = New System.Drawing.Point(16, 394)
+        Me.lb_Meter.Name = "lb_Meter"
+        Me.lb_Meter.Size = New System.Drawing.Size(46, 16)
+        Me.lb_Meter.TabIndex = 11
+        Me.lb_Meter.Text = "Label3"
         '
         'UC_Meter
         '
@@ -133,7 +133,7 @@ Partial Class UC_Meter
         Me.Controls.Add(Me.lb_comport)
         Me.Controls.Add(Me.PB_MeterPicture)
         Me.Controls.Add(Me.cb_Conway)
-        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.lb_Meter)
         Me.Controls.Add(Me.lbConway)
         Me.Controls.Add(Me.CB_Meter)
         Me.Controls.Add(Me.cb_UserNo)
@@ -155,6 +155,6 @@ Partial Class UC_Meter
     Friend WithEvents l_UserNo As System.Windows.Forms.Label
     Friend WithEvents PB_MeterPicture As System.Windows.Forms.PictureBox
     Friend WithEvents CB_Meter As System.Windows.Forms.ComboBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lb_Meter As System.Windows.Forms.Label
 
 End Class

@@ -22,7 +22,7 @@ Public Class UC_Meter
         lb_comport.ForeColor = textColor
         Me.lbConway.ForeColor = textColor
         Me.l_UserNo.ForeColor = textColor
-        Me.Label3.ForeColor = textColor
+        Me.lb_Meter.ForeColor = textColor
     End Sub
     Private Sub UI_setup(ByVal ShowPicture As Boolean)
 
@@ -32,18 +32,18 @@ Public Class UC_Meter
         PB_MeterPicture.Size = New Size(Me.Size.Width - 14, Me.Size.Width - 14)
         PB_MeterPicture.Visible = ShowPicture
         If ShowPicture = False Then
-            Label3.Location = New Point(PB_MeterPicture.Location.X, PB_MeterPicture.Location.Y + 20)
+            lb_Meter.Location = New Point(PB_MeterPicture.Location.X, PB_MeterPicture.Location.Y + 20)
         Else
-            Label3.Location = New Point(PB_MeterPicture.Location.X - 2, PB_MeterPicture.Location.Y + PB_MeterPicture.Size.Height + 10)
+            lb_Meter.Location = New Point(PB_MeterPicture.Location.X - 2, PB_MeterPicture.Location.Y + PB_MeterPicture.Size.Height + 10)
         End If
 
         ' Rows are 33 px apart. Each combo sits 155 px right of its label and 4 px higher, to line
         ' up the text.
-        l_UserNo.Location = New Point(Label3.Location.X, Label3.Location.Y + 33)
+        l_UserNo.Location = New Point(lb_Meter.Location.X, lb_Meter.Location.Y + 33)
         lbConway.Location = New Point(l_UserNo.Location.X, l_UserNo.Location.Y + 33)
         lb_comport.Location = New Point(lbConway.Location.X, lbConway.Location.Y + 33)
 
-        CB_Meter.Location = New Point(Label3.Location.X + 155, Label3.Location.Y - 4)
+        CB_Meter.Location = New Point(lb_Meter.Location.X + 155, lb_Meter.Location.Y - 4)
         cb_UserNo.Location = New Point(l_UserNo.Location.X + 155, l_UserNo.Location.Y - 4)
         cb_Conway.Location = New Point(lbConway.Location.X + 155, lbConway.Location.Y - 4)
         cb_comport.Location = New Point(lb_comport.Location.X + 155, lb_comport.Location.Y - 4)
@@ -63,7 +63,7 @@ Public Class UC_Meter
         Else
             cb_Conway.Location = New Point(CB_Meter.Location.X, CB_Meter.Location.Y + 33)
             cb_comport.Location = New Point(cb_Conway.Location.X, cb_Conway.Location.Y + 33)
-            lbConway.Location = New Point(Label3.Location.X, Label3.Location.Y + 33)
+            lbConway.Location = New Point(lb_Meter.Location.X, lb_Meter.Location.Y + 33)
             lb_comport.Location = New Point(lbConway.Location.X, lbConway.Location.Y + 33)
         End If
 
@@ -74,7 +74,7 @@ Public Class UC_Meter
 
         UI_setup(ShowPicture)
 
-        Label3.Text = MainForm.rm.GetString("DownLoad_Step2_Meter")
+        lb_Meter.Text = MainForm.rm.GetString("DownLoad_Step2_Meter")
         l_UserNo.Text = MainForm.rm.GetString("UserNo")
         DT_MeterInfo = PublicFunction.getMeterInfo_ALL()
         Dim indexSelected As Integer = 0
