@@ -58,7 +58,7 @@ Public Class Export
 
     End Sub
 
-    Private Sub PB_Cancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Clears the path so a caller reading the public text box after Cancel sees an empty
         ' string.
         tb_Path.Text = String.Empty
@@ -89,7 +89,7 @@ Public Class Export
         End If
     End Sub
 
-    Private Sub PB_Next_Click(sender As Object, e As EventArgs) Handles btnNext.Click
+    Private Sub btnNext_Click(sender As Object, e As EventArgs) Handles btnNext.Click
         DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
     ''' <summary>

@@ -34,7 +34,7 @@ Public Class UC_ClearMeterRecord
         btn_Back.Visible = False
 
     End Sub
-    Private Sub PB_Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Next.Click
+    Private Sub btn_Next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Next.Click
 
 
         ' True means Next. Back raises False.
@@ -42,7 +42,7 @@ Public Class UC_ClearMeterRecord
 
     End Sub
 
-    Private Sub PB_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Back.Click
+    Private Sub btn_Back_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Back.Click
 
         RaiseEvent rtEvent_Button(False)
 
