@@ -70,8 +70,8 @@ Public Class MainForm
         btn_Next.Visible = uc Is ucMeter
     End Sub
 
-    Private Sub ucMeter_rtEvent_MeterID(ByVal tmp As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String) Handles ucMeter.rtEvent_MeterID
-        sMeterID = tmp
+    Private Sub ucMeter_rtEvent_MeterID(ByVal MeterID As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String) Handles ucMeter.rtEvent_MeterID
+        sMeterID = MeterID
         sMeterAutoNo = Meter_AutoNo
         showStatus()
     End Sub

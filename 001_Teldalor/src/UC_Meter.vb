@@ -142,7 +142,7 @@ Public Class UC_Meter
         If PublicFunction.dr_Now_UserProfile("ConWay").ToString = "1" Then
             cb_Conway.SelectedValue = 2
             If Not cb_Conway.SelectedValue Is Nothing Then
-                LoadLocalComPoer(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
+                LoadLocalComPort(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
             Else
                 cb_Conway.SelectedValue = 1
             End If
@@ -153,7 +153,7 @@ Public Class UC_Meter
         PB_MeterPicture.BackgroundImageLayout = ImageLayout.Stretch
 
     End Sub
-    Private Sub LoadLocalComPoer(ByVal i As Integer)
+    Private Sub LoadLocalComPort(ByVal i As Integer)
         cb_comport.DataSource = Nothing
         cb_comport.Items.Clear()
         Dim DT_ComPort As DataTable
@@ -219,7 +219,7 @@ Public Class UC_Meter
         ' Wireless (Value 2) loads ports and reports a serial link (bIsCable False). Wired, or no
         ' selection, reports a cable link with no port.
         If Convert.ToInt32(cb_Conway.SelectedValue) = 2 Then
-            LoadLocalComPoer(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
+            LoadLocalComPort(Convert.ToInt32(PublicFunction.dr_Now_UserProfile("MeterComPort")))
             If Not cb_comport.SelectedValue Is Nothing Then
                 RaiseEvent rtEvent_CONNECT(False, Integer.Parse(cb_comport.SelectedValue.ToString))
             End If
@@ -365,7 +365,7 @@ Public Class UC_Meter
         My.Settings.SUserNo = Convert.ToInt32(cb_UserNo.SelectedValue.ToString)
     End Sub
 
-    Friend Delegate Sub returnEvent(ByVal tmp As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String)
+    Friend Delegate Sub returnEvent(ByVal MeterID As String, ByVal bMultiUser As Boolean, ByVal Meter_AutoNo As String)
     Friend Event rtEvent_MeterID As returnEvent
     Friend Delegate Sub returnEvent2(ByVal bIsCable As Boolean, ByVal iCOM As Integer)
     Friend Event rtEvent_CONNECT As returnEvent2
