@@ -67,25 +67,21 @@ Public Class UC_ClearMeterRecord
     ''' the normal image.
     ''' </summary>
     Private Sub btn_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btn_Back.MouseDown, btn_Next.MouseDown
-        Dim tmp As Button = sender
-        tmp.BackgroundImage = My.Resources.MSG_Button_Select
+        CType(sender, Button).BackgroundImage = My.Resources.MSG_Button_Select
 
     End Sub
 
     Private Sub btn_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Back.MouseEnter, btn_Next.MouseEnter
-        Dim tmp As Button = sender
-        tmp.BackgroundImage = My.Resources.MSG_Button
+        CType(sender, Button).BackgroundImage = My.Resources.MSG_Button
 
     End Sub
 
     Private Sub btn_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_Back.MouseLeave, btn_Next.MouseLeave
-        Dim tmp As Button = sender
-        tmp.BackgroundImage = My.Resources.MSG_Button
+        CType(sender, Button).BackgroundImage = My.Resources.MSG_Button
     End Sub
 
     Private Sub btn_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btn_Next.MouseUp, btn_Back.MouseUp
-        Dim tmp As Button = sender
-        tmp.BackgroundImage = My.Resources.MSG_Button
+        CType(sender, Button).BackgroundImage = My.Resources.MSG_Button
     End Sub
 
     Friend Delegate Sub returnEvent(ByVal bIsNext As Boolean)

@@ -344,7 +344,7 @@ Public Class UC_Meter
             DT_Meter.Rows.Add("MeterComPort", "0")
         Else
             ' Returns Nothing when no port exists, so callers must check for it.
-            If cb_comport.Text.ToString = MainForm.rm.GetString("ComPort_Non") Then
+            If cb_comport.Text = MainForm.rm.GetString("ComPort_Non") Then
                 MessageBox.Show(MainForm.rm.GetString("Msg_ComError"), MainForm.APP_Title)
                 Return Nothing
             End If
