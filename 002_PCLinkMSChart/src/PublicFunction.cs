@@ -21,9 +21,7 @@ namespace PCLinkMSChart
         {
             try 
             {
-                string x;
-                x = sTime.Substring(sTimeFormat.ToLower().IndexOf("hh"), 2);
-                return Convert.ToInt32(x);
+                return Convert.ToInt32(sTime.Substring(sTimeFormat.ToLower().IndexOf("hh"), 2));
             }
             catch 
             {
@@ -40,9 +38,7 @@ namespace PCLinkMSChart
         {
             try 
             {
-                string x;
-                x = sTime.Substring(sTimeFormat.ToLower().IndexOf("mm"), 2);
-                return Convert.ToInt32(x);
+                return Convert.ToInt32(sTime.Substring(sTimeFormat.ToLower().IndexOf("mm"), 2));
             }
             catch (Exception) 
             {
