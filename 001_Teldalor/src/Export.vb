@@ -18,7 +18,7 @@ Public Class Export
 
 
     Private Sub Export_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.setToolTip()
+        Me.setButtonText()
         ' Keeps only the digits of the formatted time, so separators such as "/" or ":" never
         ' reach the file name; "12:30:05" gives "123005".
         sFileName = "ExportFile_" + System.Text.RegularExpressions.Regex.Replace(DateTime.Now.ToString(MainForm.sDateFormat), "[^0-9]", "")
@@ -52,7 +52,7 @@ Public Class Export
         path.Dispose()
     End Sub
 
-    Private Sub setToolTip()
+    Private Sub setButtonText()
         btnNext.Text = MainForm.rm.GetString("Button_OK")
         btnCancel.Text = MainForm.rm.GetString("Button_Cancel")
 

@@ -9,9 +9,9 @@ Public Class UC_ClearMeterRecord
     Private Sub UC_ClearMeterRecord_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lb_MSG.ForeColor = Color.FromArgb(66, 66, 66)
         lb_MSG.Text = MainForm.rm.GetString("ClearData_Step3")
-        setToolTip()
+        setButtonText()
     End Sub
-    Private Sub setToolTip()
+    Private Sub setButtonText()
 
         btn_Back.Text = MainForm.rm.GetString("Button_Back")
         btn_Next.Text = MainForm.rm.GetString("Button_Next")
